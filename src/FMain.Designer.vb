@@ -73,6 +73,7 @@ Partial Class FMain
         '
         'SeatPanel
         '
+        Me.SeatPanel.AllowUserToAddRows = False
         Me.SeatPanel.AllowUserToResizeColumns = False
         Me.SeatPanel.AllowUserToResizeRows = False
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.Color.White

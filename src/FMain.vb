@@ -54,9 +54,9 @@ Public Class FMain
 
         '座席猫の作成
         SeatPanel.Rows.Clear()          'データグリッドビューを全削除
-        ' The grid's new-row line is left at its default, so these three rows plus that line are
-        ' the four rows that every row loop here indexes 0 to 3.
-        SeatPanel.Rows.Add(3)           '行数の設定
+        ' The grid has no new-row line, so these are the four rows that every row loop here
+        ' indexes 0 to 3.
+        SeatPanel.Rows.Add(4)           '行数の設定
         Dim row, col As Integer
         For row = 1 To 4
             For col = 1 To 11
