@@ -90,6 +90,9 @@ Public Class FMain
         CmbClass.Text = "1"             'クラス数コンボボックスの初期値設定
         CmbGrade.Text = "1"             '学年コンボボックスの初期値設定
 
+        ' The hidden OKListTmp sorts only once it has a window handle, which a hidden control is not
+        ' given by itself.
+        Dim TmpHandle As IntPtr = OKListTmp.Handle
         MoveTimer.Enabled = False       '回収タイマーの初期化
         ' IntervalTime is in seconds, so 30 becomes 30000 ms. A value of 0 or less is rejected by
         ' Timer.Interval with an exception.

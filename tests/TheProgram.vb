@@ -29,10 +29,10 @@ Friend Module TheProgram
     End Function
 
     ''' <summary>
-    ''' Writes settings.xml and pcdata.xml: seat PC i is PC0i with the shared folder
-    ''' Root/pc0i/share, made empty here, and 保存先 is made empty too.
+    ''' Writes settings.xml (3 classes, a tick a second) and pcdata.xml: seat PC 5 is PC05, whose
+    ''' shared folder Root/pc05/share is made empty here, as is 保存先.
     ''' </summary>
-    Friend Sub Configure(Optional ByVal noMember As String = "1107", Optional ByVal classNum As Integer = 3)
+    Friend Sub Configure(Optional ByVal noMember As String = "1107")
         If Directory.Exists(Root) Then Directory.Delete(Root, True)
         Directory.CreateDirectory(DstFolder)
         Dim pcs(44) As PCName
@@ -44,7 +44,7 @@ Friend Module TheProgram
         Using file As New FileStream(DataFile("pcdata.xml"), FileMode.Create)
             Call New XmlSerializer(GetType(PCName())).Serialize(file, pcs)
         End Using
-        Dim setting As New Settings With {.ClassNum = classNum, .DstFolder = DstFolder, .IntervalTime = 1, .NoMember = noMember}
+        Dim setting As New Settings With {.ClassNum = 3, .DstFolder = DstFolder, .IntervalTime = 1, .NoMember = noMember}
         Using file As New FileStream(DataFile("settings.xml"), FileMode.Create)
             Call New XmlSerializer(GetType(Settings)).Serialize(file, setting)
         End Using
@@ -59,7 +59,6 @@ Friend Module TheProgram
         Dim ready As New ManualResetEvent(False)
         UiThread = New Thread(Sub()
                                   Carrier = New Control()
-                                  Carrier.CreateControl()
                                   Dim handle = Carrier.Handle
                                   ready.Set()
                                   GetType(FMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
@@ -112,15 +111,19 @@ Friend Module TheProgram
 
     Private Function Answer(ByVal answers() As DialogResult) As String()
         Dim captions As New List(Of String)
+        Dim answered As New List(Of Form)
         For Each result In answers
             Dim dialog As Form = Nothing
             WaitFor(Function()
-                        dialog = OpenDialogs.FirstOrDefault
+                        dialog = OpenDialogs.Except(answered).FirstOrDefault
                         Return dialog IsNot Nothing
                     End Function)
-            captions.Add(Ui(Function() dialog.Text))
-            Ui(Sub() dialog.DialogResult = result)
-            WaitFor(Function() Not dialog.Visible)
+            answered.Add(dialog)
+            ' The last answer may end the program: nothing is asked of its thread after it.
+            captions.Add(Ui(Function()
+                                dialog.DialogResult = result
+                                Return dialog.Text
+                            End Function))
         Next
         Return captions.ToArray
     End Function
@@ -138,6 +141,20 @@ Friend Module TheProgram
             Thread.Sleep(50)
         Loop
     End Sub
+
+    ''' <summary>Seat number's cell on the seat map, numbered down the columns.</summary>
+    Friend Function Seat(ByVal number As Integer) As DataGridViewCell
+        Return Main.SeatPanel.Rows((number - 1) Mod 4).Cells((number - 1) \ 4)
+    End Function
+
+    Friend Function Texts(ByVal list As ListView) As String()
+        Return list.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).ToArray
+    End Function
+
+    ''' <summary>ファイル名間違い's rows, each file name and its reason.</summary>
+    Friend Function Missed() As String()
+        Return Ui(Function() Main.MissList.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & " " & item.SubItems(1).Text).ToArray)
+    End Function
 
     ''' <summary>Raises a component's event as Windows Forms does: a timer's Tick, a grid's mouse events.</summary>
     Friend Sub Raise(ByVal target As Object, ByVal eventName As String, ByVal args As EventArgs)
