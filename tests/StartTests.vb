@@ -16,9 +16,9 @@ Public Class StartTests
                Assert.Equal(10, Main.SeatPanel.Rows(1).Cells(2).Value)
                Assert.Equal(44, Main.SeatPanel.Rows(3).Cells(10).Value)
                Assert.Equal({"1", "2", "3"}, Main.CmbClass.Items.Cast(Of String))
-               Assert.Equal(Color.Black, Main.SeatPanel.Rows(2).Cells(1).Style.BackColor)
-               Assert.Equal(Color.White, Main.SeatPanel.Rows(1).Cells(2).Style.BackColor)
-               Assert.Equal(Color.White, Main.SeatPanel.Rows(2).Cells(0).Style.BackColor)
+               Assert.Equal(Color.Black, Seat(7).Style.BackColor)
+               Assert.Equal(Color.White, Seat(10).Style.BackColor)
+               Assert.Equal(Color.White, Seat(3).Style.BackColor)
            End Sub)
     End Sub
 
