@@ -242,6 +242,7 @@ Public Class FMain
                 End If
             Next
         End If
+        Me.SeatPanel.Refresh()
 
     End Sub
 
@@ -789,6 +790,7 @@ Public Class FMain
             OKList.Items.Add(wsplit(0))
 
         Next
+        Me.SeatPanel.Refresh()
 
     End Sub
 
