@@ -168,7 +168,7 @@ Public Class FSetting
         Dim Row() As String
         Dim cnt As Integer
         Dim DataObj As IDataObject = Clipboard.GetDataObject()
-        If DataObj.GetDataPresent(DataFormats.Text) Then
+        If DataObj IsNot Nothing AndAlso DataObj.GetDataPresent(DataFormats.Text) Then
             '取り込み
             Ary = CStr(DataObj.GetData(DataFormats.Text)).Split(vbCrLf)
             cnt = 0
@@ -201,7 +201,7 @@ Public Class FSetting
         Dim Row() As String
         Dim cnt As Integer
         Dim DataObj As IDataObject = Clipboard.GetDataObject()
-        If DataObj.GetDataPresent(DataFormats.Text) Then
+        If DataObj IsNot Nothing AndAlso DataObj.GetDataPresent(DataFormats.Text) Then
             '取り込み
             Ary = CStr(DataObj.GetData(DataFormats.Text)).Split(vbCrLf)
             ' Starts at the placeholder row's index. Rows.Add inserts before the placeholder, so

@@ -121,7 +121,7 @@ Public Class SettingsWindowTests
     End Sub
 
     <Fact>
-    Sub PastingSeatPCsFillsTheRowsFromTheTopAndRejectsOtherCellCountsAndNonText()
+    Sub PastingSeatPCsFillsTheRowsFromTheTopAndRejectsOtherCellCountsNonTextAndAnEmptyClipboard()
         Ui(Sub()
                Window.TabControl1.SelectedTab = Window.TabRelation
                Clipboard.SetText("B01" & vbTab & "tmp\b" & vbTab & "s1" & vbCrLf & "B02" & vbTab & "tmp\c" & vbTab & "s2" & vbCrLf)
@@ -132,15 +132,22 @@ Public Class SettingsWindowTests
         Assert.Equal({"エラー"}, Press(Sub() Window.BtnLoadExcel.PerformClick(), DialogResult.OK))
         Ui(Sub() Clipboard.SetImage(New Bitmap(1, 1)))
         Assert.Equal({"エラー"}, Press(Sub() Window.BtnLoadExcel.PerformClick(), DialogResult.OK))
+        Ui(Sub() Clipboard.Clear())
+        Assert.Equal({"エラー"}, Press(Sub() Window.BtnLoadExcel.PerformClick(), DialogResult.OK))
         Ui(Sub() Assert.Equal("B01 tmp\b s1", Rows(Window.GridRelation)(0)))
     End Sub
 
     <Fact>
-    Sub PastingUnusedNumbersAppendsRowsThatSaveAsUnusedNumbers()
+    Sub PastingUnusedNumbersAppendsRowsThatSaveAsUnusedNumbersAndAnEmptyClipboardIsAnError()
         Ui(Sub()
                Window.TabControl1.SelectedTab = Window.TabNoMember
                Clipboard.SetText("1" & vbTab & "2" & vbTab & "3" & vbCrLf & "3" & vbTab & "1" & vbTab & "12" & vbCrLf)
                Window.BtnLoadExcelNum.PerformClick()
+               Assert.Equal(4, Rows(Window.GridNoMember).Length)
+               Clipboard.Clear()
+           End Sub)
+        Assert.Equal({"エラー"}, Press(Sub() Window.BtnLoadExcelNum.PerformClick(), DialogResult.OK))
+        Ui(Sub()
                Assert.Equal(4, Rows(Window.GridNoMember).Length)
                Window.BtnOK.PerformClick()
            End Sub)
