@@ -70,6 +70,20 @@ Public Class CollectionTests
     End Sub
 
     <Fact>
+    Sub AFullWidthNumberOfTheClassIsAcceptedAndNarrowedByConversion()
+        File.WriteAllText(Share(1) & "/１１０３.txt", "")
+        File.WriteAllText(Share(2) & "/１２０４.txt", "")
+        Tick()
+        Assert.Equal({"１２０４_PC02.txt 学年/組 間違い"}, Missed())
+        Ui(Sub()
+               Assert.Equal(Color.Yellow, Seat(3).Style.BackColor)
+               Assert.Equal({"１１０３_PC01.txt"}, Texts(Main.OKList))
+               Main.BtnConv.PerformClick()
+           End Sub)
+        Assert.True(File.Exists(DstFolder & "/1103_PC01.txt"))
+    End Sub
+
+    <Fact>
     Sub TheExtensionBoxAcceptsOnlyItsExtensionsInAnyCase()
         File.WriteAllText(Share(1) & "/1101.docx", "")
         File.WriteAllText(Share(2) & "/1102.pdf", "")
