@@ -117,13 +117,14 @@ Public Class FMain
         Dim PCNFile As String = Application.StartupPath _
                        & "\" & "pcdata.xml"
         Dim PCNSerializer As New XmlSerializer(GetType(PCName()))
-        Dim srpcdata As FileStream
+        Dim srpcdata As FileStream = Nothing
 
         Try
             srpcdata = New FileStream(PCNFile, FileMode.Open)
             PCN = DirectCast(PCNSerializer.Deserialize(srpcdata), PCName())
             srpcdata.Close()
         Catch ex As Exception
+            If srpcdata IsNot Nothing Then srpcdata.Close()
             MessageBox.Show("pcdata.xmlの読み込みでエラーが発生しました。" _
                     & vbCrLf & ex.Message, _
                     "エラー", _
@@ -142,13 +143,14 @@ Public Class FMain
         Dim SetFile As String = Application.StartupPath _
                            & "\" & "settings.xml"
         Dim SetSerializer As New XmlSerializer(GetType(Settings))
-        Dim srset As FileStream
+        Dim srset As FileStream = Nothing
 
         Try
             srset = New FileStream(SetFile, FileMode.Open)
             Setting = DirectCast(SetSerializer.Deserialize(srset), Settings)
             srset.Close()
         Catch ex As Exception
+            If srset IsNot Nothing Then srset.Close()
             MessageBox.Show("settings.xmlの読み込みでエラーが発生しました。" _
                     & vbCrLf & ex.Message, _
                     "エラー", _
@@ -177,6 +179,7 @@ Public Class FMain
         Try
             PCNSerializer.Serialize(srpcdata, PCN)
         Catch ex As Exception
+            srpcdata.Close()
             Return False
         End Try
 
@@ -196,6 +199,7 @@ Public Class FMain
         Try
             SetSerializer.Serialize(srsetting, Setting)
         Catch ex As Exception
+            srsetting.Close()
             Return False
         End Try
 
@@ -291,9 +295,8 @@ Public Class FMain
         '生徒PC数分のループ
         For loop1 As Integer = 1 To CLASSMEMBER
 
-            ' Both flags are declared per PC, not per file. Once one file from a PC sets them,
-            ' every later file from that PC that passes the format checks is listed as 同ファイル or
-            ' 同番号.
+            ' Both flags are cleared again for each file below, so only the file that set them is
+            ' listed as 同ファイル or 同番号.
             Dim DuplicationFlag As Boolean = False          '二重処理防止フラグ（ファイル修正の単純化に使用）
             Dim DoubleFlag As Boolean = False
             ' The two elements are the two MissList columns, file name and error text. Element 0
@@ -321,6 +324,8 @@ Public Class FMain
 
                 Dim FullFilePath As String
                 For Each FullFilePath In srcFileNames           'ファイルパス分のループ
+                    DuplicationFlag = False
+                    DoubleFlag = False
 
                     'ファイル名変更処理
                     Try
@@ -355,6 +360,7 @@ Public Class FMain
                             Loop
                             nametmp(0) &= "_" & Cnt.ToString("00") & Path.GetExtension(FullFilePath)
                             File.Move(FullFilePath, Setting.DstFolder & "\" & nametmp(0))
+                            Count += 1
                             DuplicationFlag = True
                         End If
 
@@ -450,6 +456,7 @@ Public Class FMain
                                  "エラー", _
                                  MessageBoxButtons.OK, _
                                  MessageBoxIcon.Error)
+                        LoopStatus.Text = "実行中"
                         Exit Sub
                     End Try
 
@@ -712,7 +719,7 @@ Public Class FMain
             '間違いファイル再設定
 
             '4桁の数字以下(処理中断)
-            If IsNumeric(wsplit(0).Substring(0, 4)) = False Then
+            If Len(wsplit(0)) < 4 OrElse IsNumeric(wsplit(0).Substring(0, 4)) = False Then
                 wsplit(1) = "４桁番号でない"
                 MissList.Items.Add(New ListViewItem(wsplit))
                 MissList.Items(MissList.Items.Count - 1).ForeColor = Color.Red
@@ -720,7 +727,7 @@ Public Class FMain
             End If
 
             '番号5桁以上(処理中断)
-            If IsNumeric(wsplit(0).Substring(4, 1)) = True Then
+            If IsNumeric(Mid(wsplit(0), 5, 1)) = True Then
                 wsplit(1) = "番号５桁以上"
                 MissList.Items.Add(New ListViewItem(wsplit))
                 MissList.Items(MissList.Items.Count - 1).ForeColor = Color.Red
@@ -738,7 +745,8 @@ Public Class FMain
 
             '重複を確認
             If IsNumeric(Path.GetFileNameWithoutExtension(FullFilePath).Substring(Path.GetFileNameWithoutExtension(FullFilePath).Length - 2)) = True _
-             And Path.GetFileNameWithoutExtension(FullFilePath).Substring(Path.GetFileNameWithoutExtension(FullFilePath).Length - 3, 1) = "_" Then
+             And Path.GetFileNameWithoutExtension(FullFilePath).Substring(Path.GetFileNameWithoutExtension(FullFilePath).Length - 3, 1) = "_" _
+             And InStr(Path.GetFileNameWithoutExtension(FullFilePath), "_") < Path.GetFileNameWithoutExtension(FullFilePath).Length - 2 Then
                 wsplit(1) = "同ファイル"
                 MissList.Items.Add(New ListViewItem(wsplit))
                 Continue For

@@ -37,6 +37,10 @@ Public Class FSetting
             End If
         Next
 
+        ' Filling the boxes and grids above raised the change handlers: only the user's own changes count.
+        ChgFlag(1) = False
+        ChgFlag(2) = False
+
     End Sub
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
@@ -159,8 +163,9 @@ Public Class FSetting
     End Sub
 
     Private Sub BtnFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFolder.Click
-        FolderDlg.ShowDialog()
-        TxtDstFolder.Text = FolderDlg.SelectedPath
+        If FolderDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            TxtDstFolder.Text = FolderDlg.SelectedPath
+        End If
     End Sub
 
     Private Sub BtnLoadExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLoadExcel.Click
@@ -183,7 +188,7 @@ Public Class FSetting
                         Exit Sub
                     End If
                     ' Removes the LF left at the start of each line after the first.
-                    If Asc(Row(0).Substring(0, 1)) = 10 Then Row(0) = Row(0).Substring(1)
+                    If Row(0).StartsWith(vbLf) Then Row(0) = Row(0).Substring(1)
                     GridRelation.Rows(cnt).Cells(0).Value = Row(0)
                     GridRelation.Rows(cnt).Cells(1).Value = Row(1)
                     GridRelation.Rows(cnt).Cells(2).Value = Row(2)

@@ -63,7 +63,7 @@ Public Class CollectionTests
                       "1106_PC07.txt 欠席番号", "1107_PC08.txt 欠番"}, Missed())
         Ui(Sub()
                Assert.Empty(Main.OKList.Items)
-               Assert.Equal("7ファイル回収しました", Main.GetStatus.Text)
+               Assert.Equal("8ファイル回収しました", Main.GetStatus.Text)
            End Sub)
         Assert.True(File.Exists(DstFolder & "/1104_PC04_03.txt"))
         Assert.True(File.Exists(DstFolder & "/1105_PC05-dbl.txt"))
@@ -101,6 +101,18 @@ Public Class CollectionTests
                Assert.False(Main.MoveTimer.Enabled)
                Assert.Equal("実行", Main.BtnExec.Text)
                Assert.Equal("停止中", Main.LoopStatus.Text)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Sub AFileThatFailsShowsAnErrorAndTheNextTickCollectsAgain()
+        File.WriteAllText(Share(1) & "/abc", "")
+        File.WriteAllText(Share(2) & "/1102.txt", "")
+        Assert.Equal({"エラー"}, ExecAndTick(DialogResult.OK))
+        Tick()
+        Ui(Sub()
+               Assert.Equal({"1102_PC02.txt"}, Texts(Main.OKList))
+               Assert.Equal("実行中", Main.LoopStatus.Text)
            End Sub)
     End Sub
 

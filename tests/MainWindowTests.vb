@@ -96,7 +96,7 @@ Public Class MainWindowTests
 
     <Fact>
     Sub ResetClearsTheSubmissionMarksAndRebuildsBothListsFromTheTargetFolder()
-        For Each name In {"1101_PC01.txt", "1105_PC05.docx", "abcd_PC01.txt", "11021_PC02.txt", "1203_PC03.txt", "1104_PC04_02.txt",
+        For Each name In {"1101_PC01.txt", "1103_03.txt", "1105_PC05.docx", "abcd_PC01.txt", "11021_PC02.txt", "1203_PC03.txt", "1104_PC04_02.txt",
                           "1104_PC04-dbl.txt", "1100_PC06.txt", "1106_PC07.txt", "1107_PC08.txt"}
             File.WriteAllText(DstFolder & "/" & name, "")
         Next
@@ -105,8 +105,9 @@ Public Class MainWindowTests
                Seat(6).Style.BackColor = Color.Gray
                Main.TxtExt.Text = "txt"
                Main.BtnReset.PerformClick()
-               Assert.Equal({"1101_PC01.txt"}, Texts(Main.OKList))
+               Assert.Equal({"1101_PC01.txt", "1103_03.txt"}, Texts(Main.OKList).OrderBy(Function(s) s))
                Assert.Equal(Color.Yellow, Seat(1).Style.BackColor)
+               Assert.Equal(Color.Yellow, Seat(3).Style.BackColor)
                Assert.Equal(Color.White, Seat(2).Style.BackColor)
                Assert.Equal(Color.Gray, Seat(6).Style.BackColor)
                Assert.Equal(Color.Black, Seat(7).Style.BackColor)

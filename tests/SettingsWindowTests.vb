@@ -134,7 +134,12 @@ Public Class SettingsWindowTests
         Assert.Equal({"エラー"}, Press(Sub() Window.BtnLoadExcel.PerformClick(), DialogResult.OK))
         Ui(Sub() Clipboard.Clear())
         Assert.Equal({"エラー"}, Press(Sub() Window.BtnLoadExcel.PerformClick(), DialogResult.OK))
-        Ui(Sub() Assert.Equal("B01 tmp\b s1", Rows(Window.GridRelation)(0)))
+        Ui(Sub()
+               Assert.Equal("B01 tmp\b s1", Rows(Window.GridRelation)(0))
+               Clipboard.SetText(vbTab & "tmp\d" & vbTab & "s3" & vbCrLf)
+               Window.BtnLoadExcel.PerformClick()
+               Assert.Equal(" tmp\d s3", Rows(Window.GridRelation)(0))
+           End Sub)
     End Sub
 
     <Fact>

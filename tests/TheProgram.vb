@@ -84,9 +84,6 @@ Friend Module TheProgram
                                                Next
                                            End Sub))
         Next
-        ' ReadXML leaves a data file open when it cannot read it: the file is freed once that stream is collected.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
     Friend Function Ended() As Boolean
