@@ -583,12 +583,14 @@ Public Class FMain
     End Sub
 
     Private Sub SubMenuOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubMenuOff.Click
-        ' This throws if no cell is selected. A right-click on a cell selects one first.
+        ' A right-click on a cell selects one first. One beside the cells selects none, and the menu then does nothing.
+        If SeatPanel.SelectedCells.Count = 0 Then Exit Sub
         SeatPanel.Rows(SeatPanel.SelectedCells.Item(0).RowIndex).Cells(SeatPanel.SelectedCells.Item(0).ColumnIndex).Style.BackColor = Color.White
     End Sub
 
 
     Private Sub SubMenuAbs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubMenuAbs.Click
+        If SeatPanel.SelectedCells.Count = 0 Then Exit Sub
         SeatPanel.Rows(SeatPanel.SelectedCells.Item(0).RowIndex).Cells(SeatPanel.SelectedCells.Item(0).ColumnIndex).Style.BackColor = Color.Gray
     End Sub
 
@@ -811,6 +813,7 @@ Public Class FMain
     End Sub
 
     Private Sub SubMenuOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubMenuOn.Click
+        If SeatPanel.SelectedCells.Count = 0 Then Exit Sub
         SeatPanel.Rows(SeatPanel.SelectedCells.Item(0).RowIndex).Cells(SeatPanel.SelectedCells.Item(0).ColumnIndex).Style.BackColor = Color.Yellow
     End Sub
 

@@ -47,6 +47,11 @@ Public Class MainWindowTests
                Assert.Equal(Color.Yellow, Seat(10).Style.BackColor)
                Main.SubMenuOff.PerformClick()
                Assert.Equal(Color.White, Seat(10).Style.BackColor)
+               Main.SeatPanel.ClearSelection()
+               For Each item In {Main.SubMenuOff, Main.SubMenuOn, Main.SubMenuAbs}
+                   item.PerformClick()
+               Next
+               Assert.Equal(Color.White, Seat(10).Style.BackColor)
            End Sub)
     End Sub
 
