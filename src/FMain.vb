@@ -403,9 +403,9 @@ Public Class FMain
 
                         '番号が間違っている(処理中断)
                         Dim StdNumber As Integer = Val(StrConv(nametmp(0).Substring(2, 2), VbStrConv.Narrow))       'PC番号下2桁抽出
-                        ' Despite the name, this is the column index. Seat 10 gives column Int(9 /
-                        ' 4) = 2 and row 9 Mod 4 = 1, the cell that holds 10.
-                        Dim RowNumber As Integer = Int((StdNumber - 1) / 4)                                         'PC番号->DataGridViewRow番号
+                        ' Seat 10 gives column Int(9 / 4) = 2 and row 9 Mod 4 = 1, the cell that
+                        ' holds 10.
+                        Dim ColNumber As Integer = Int((StdNumber - 1) / 4)                                         'PC番号->DataGridViewColumn番号
                         ' This range check must stay ahead of the cell lookups below. Seat 0 would
                         ' give column Int(-0.25) = -1, and seat 45 or more would give column 11,
                         ' neither of which exists.
@@ -417,7 +417,7 @@ Public Class FMain
                         End If
 
                         '欠席者が出席している(処理中断)
-                        If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(RowNumber).Style.BackColor = Color.Gray Then
+                        If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(ColNumber).Style.BackColor = Color.Gray Then
                             nametmp(1) = "欠席番号"
                             MissList.Items.Add(New ListViewItem(nametmp))
                             MissList.Items(MissList.Items.Count - 1).ForeColor = Color.Red
@@ -425,7 +425,7 @@ Public Class FMain
                         End If
 
                         '欠番を受信してしまっている(処理中断)
-                        If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(RowNumber).Style.BackColor = Color.Black Then
+                        If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(ColNumber).Style.BackColor = Color.Black Then
                             nametmp(1) = "欠番"
                             MissList.Items.Add(New ListViewItem(nametmp))
                             MissList.Items(MissList.Items.Count - 1).ForeColor = Color.Red
@@ -440,7 +440,7 @@ Public Class FMain
                         End If
 
                         '----ここから座席猫処理-----------------------------------------------------
-                        SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(RowNumber).Style.BackColor = Color.Yellow
+                        SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(ColNumber).Style.BackColor = Color.Yellow
                         Me.SeatPanel.Refresh()
                         ' Each tick's accepted names are gathered in the hidden OKListTmp and
                         ' sorted as one batch. Entries already in OKList from earlier ticks keep
@@ -764,7 +764,7 @@ Public Class FMain
 
             '番号が間違っている(処理中断)
             Dim StdNumber As Integer = Val(StrConv(wsplit(0).Substring(2, 2), VbStrConv.Narrow))       'PC番号下2桁抽出
-            Dim RowNumber As Integer = Int((StdNumber - 1) / 4)                                         'PC番号->DataGridViewRow番号
+            Dim ColNumber As Integer = Int((StdNumber - 1) / 4)                                         'PC番号->DataGridViewColumn番号
             If StdNumber = 0 Or StdNumber >= 45 Then
                 wsplit(1) = "番号間違い"
                 MissList.Items.Add(New ListViewItem(wsplit))
@@ -773,7 +773,7 @@ Public Class FMain
             End If
 
             '欠席者が出席している(処理中断)
-            If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(RowNumber).Style.BackColor = Color.Gray Then
+            If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(ColNumber).Style.BackColor = Color.Gray Then
                 wsplit(1) = "欠席番号"
                 MissList.Items.Add(New ListViewItem(wsplit))
                 MissList.Items(MissList.Items.Count - 1).ForeColor = Color.Red
@@ -781,7 +781,7 @@ Public Class FMain
             End If
 
             '欠番を受信してしまっている(処理中断)
-            If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(RowNumber).Style.BackColor = Color.Black Then
+            If SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(ColNumber).Style.BackColor = Color.Black Then
                 wsplit(1) = "欠番"
                 MissList.Items.Add(New ListViewItem(wsplit))
                 MissList.Items(MissList.Items.Count - 1).ForeColor = Color.Red
@@ -796,7 +796,7 @@ Public Class FMain
                 Continue For
             End If
 
-            SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(RowNumber).Style.BackColor = Color.Yellow
+            SeatPanel.Rows((StdNumber - 1) Mod 4).Cells(ColNumber).Style.BackColor = Color.Yellow
             OKList.Items.Add(wsplit(0))
 
         Next
