@@ -452,7 +452,7 @@ Public Class FMain
                     Catch ex As Exception
                         'ファイル移動中のエラー処理
                         MessageBox.Show("ファイル回収中にエラーが発生しました。" _
-                                & vbCrLf & "エラーファイル：" & FullFilePath.ToString, _
+                                & vbCrLf & "エラーファイル：" & FullFilePath, _
                                  "エラー", _
                                  MessageBoxButtons.OK, _
                                  MessageBoxIcon.Error)
