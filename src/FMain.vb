@@ -221,7 +221,7 @@ Public Class FMain
     Private Sub UpdateNoMember()
         Dim row, col As Integer
         Dim NoMember() As String
-        Dim NMStnNo() As Char = {","}
+        Dim NMSeparator() As Char = {","}
         Dim Num As Integer
         Dim str As String
         ' Every seat is reset to white first, so changing grade or class also clears yellow and
@@ -235,7 +235,7 @@ Public Class FMain
         ' then a two-digit seat number. "1207" blacks out seat 7 of grade 1, class 2, at row 2,
         ' column 1. An entry shorter than four characters throws in Substring.
         If Setting.NoMember <> "blank" Then
-            NoMember = Setting.NoMember.Split(NMStnNo)
+            NoMember = Setting.NoMember.Split(NMSeparator)
             For Each str In NoMember
                 If str.Substring(0, 1) = CmbGrade.Text Then
                     If Val(str.Substring(1, 1)) = Val(CmbClass.Text) Then
@@ -496,13 +496,13 @@ Public Class FMain
 
     Private Function ChkExt(ByVal Ext As String) As Boolean
         Dim Exts() As String
-        Dim Excp() As Char = {","}
+        Dim ExtSeparator() As Char = {","}
         Dim str As String
         ' An empty extension box accepts every extension.
         If TxtExt.Text = "" Then
             Return True
         End If
-        Exts = TxtExt.Text.Split(Excp)
+        Exts = TxtExt.Text.Split(ExtSeparator)
         For Each str In Exts
             ' Entries are written without the dot and compared case-insensitively, so "doc,docx"
             ' matches ".DOCX". Spaces are not trimmed, so " docx" never matches.
