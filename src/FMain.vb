@@ -295,10 +295,6 @@ Public Class FMain
         '生徒PC数分のループ
         For loop1 As Integer = 1 To CLASSMEMBER
 
-            ' Both flags are cleared again for each file below, so only the file that set them is
-            ' listed as 同ファイル or 同番号.
-            Dim DuplicationFlag As Boolean = False          '二重処理防止フラグ（ファイル修正の単純化に使用）
-            Dim DoubleFlag As Boolean = False
             ' The two elements are the two MissList columns, file name and error text. Element 0
             ' holds the name the file was moved to, which is what the delete buttons join onto
             ' DstFolder.
@@ -324,8 +320,10 @@ Public Class FMain
 
                 Dim FullFilePath As String
                 For Each FullFilePath In srcFileNames           'ファイルパス分のループ
-                    DuplicationFlag = False
-                    DoubleFlag = False
+                    ' Both flags are declared per file, so only the file that set them is listed as
+                    ' 同ファイル or 同番号.
+                    Dim DuplicationFlag As Boolean = False          '二重処理防止フラグ（ファイル修正の単純化に使用）
+                    Dim DoubleFlag As Boolean = False
 
                     'ファイル名変更処理
                     Try
